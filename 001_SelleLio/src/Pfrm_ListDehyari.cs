@@ -6,7 +6,7 @@ using SelleLio.UserInterFace;
 namespace SelleLio {
     public class Pfrm_ListDehyari : OfficeForm {
         UIYearMoney uiYearMoney1;
-        UIsendingData uIsendingData1;
+        UISyncData uIsendingData1;
         private System.ComponentModel.IContainer components = null;
 
         public Pfrm_ListDehyari() {
@@ -33,7 +33,7 @@ namespace SelleLio {
         /// Only the year panel starts visible.
         /// </summary>
         private void InitializeComponent() {
-            this.uIsendingData1 = new SelleLio.UserInterFace.UIsendingData();
+            this.uIsendingData1 = new SelleLio.UserInterFace.UISyncData();
             this.uiYearMoney1 = new SelleLio.UserInterFace.UIYearMoney();
             this.SuspendLayout();
             // uIsendingData1

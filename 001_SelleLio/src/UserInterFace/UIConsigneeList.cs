@@ -1,5 +1,4 @@
 using PG_GeneralUI;
-using PG_GeneralUI.UserInterFace;
 using System;
 using System.Windows.Forms;
 using SelleLio.BusinessAcessLayer;
