@@ -1,12 +1,19 @@
 using System;
+using System.Collections.Generic;
+using System.Configuration;
+using System.Data;
 using System.Windows.Forms;
 using DevComponents.DotNetBar;
+using SelleLio.BusinessAcessLayer;
 using SelleLio.UserInterFace;
 
 namespace SelleLio {
     public class Pfrm_ListDehyari : OfficeForm {
         UIYearMoney uiYearMoney1;
         UISyncData uIsendingData1;
+        UIErrShowLog uiErrShowLog1;
+        ButtonX buttonSend;
+        List<Dummyinfo> errors = new List<Dummyinfo>();
         private System.ComponentModel.IContainer components = null;
 
         public Pfrm_ListDehyari() {
@@ -21,6 +28,34 @@ namespace SelleLio {
             uiYearMoney1.Fill();
         }
 
+        /// <summary>
+        /// Sends the ticked years whose budget coding is current; the others are left out and their
+        /// errors logged beside the ones that the send adds later.
+        /// </summary>
+        private void buttonSend_Click(object sender, EventArgs e) {
+            DataRow[] ticked = uiYearMoney1.ListDehyariha.Select("ErsalWeb = true");
+            if (ticked.Length == 0)
+                return;
+            errors.Clear();
+            DataTable years = uiYearMoney1.ListDehyariha.Clone();
+            foreach (DataRow year in ticked) {
+                IList<Dummyinfo> codingErrors = new VouncherBAL().CheckDoreMaliForCodingBudget(int.Parse(year["Years"].ToString()), year["NameLa"].ToString(), year["Adress"].ToString());
+                errors.AddRange(codingErrors);
+                if (codingErrors.Count == 0)
+                    years.ImportRow(year);
+            }
+            uIsendingData1.Visible = true;
+            uiErrShowLog1.Visible = true;
+            uIsendingData1.StartSync(years, ConfigurationManager.AppSettings["SerialLock"], ref errors);
+            ShowErrors();
+        }
+
+        private void ShowErrors() {
+            uiErrShowLog1.ClearError();
+            foreach (Dummyinfo error in errors)
+                uiErrShowLog1.AddErritem(error);
+        }
+
         protected override void Dispose(bool disposing) {
             if (disposing && (components != null)) {
                 components.Dispose();
@@ -30,12 +65,28 @@ namespace SelleLio {
 
 
         /// <summary>
-        /// Only the year panel starts visible.
+        /// Only the year panel and the send button start visible.
         /// </summary>
         private void InitializeComponent() {
             this.uIsendingData1 = new SelleLio.UserInterFace.UISyncData();
             this.uiYearMoney1 = new SelleLio.UserInterFace.UIYearMoney();
+            this.uiErrShowLog1 = new SelleLio.UserInterFace.UIErrShowLog();
+            this.buttonSend = new DevComponents.DotNetBar.ButtonX();
             this.SuspendLayout();
+            // uiErrShowLog1
+            this.uiErrShowLog1.Location = new System.Drawing.Point(233, 205);
+            this.uiErrShowLog1.Name = "uiErrShowLog1";
+            this.uiErrShowLog1.Size = new System.Drawing.Size(738, 299);
+            this.uiErrShowLog1.TabIndex = 2;
+            this.uiErrShowLog1.Visible = false;
+            this.uiErrShowLog1.OnIsRefreshButtonPressed += new PG_GeneralUI.UC_Grid.OnIsRefreshButtonPressedEventHandler(this.ShowErrors);
+            // buttonSend
+            this.buttonSend.Location = new System.Drawing.Point(841, 512);
+            this.buttonSend.Name = "buttonSend";
+            this.buttonSend.Size = new System.Drawing.Size(120, 30);
+            this.buttonSend.TabIndex = 3;
+            this.buttonSend.Text = "ارسال اطلاعات";
+            this.buttonSend.Click += new System.EventHandler(this.buttonSend_Click);
             // uIsendingData1
             this.uIsendingData1.AllowEdit = false;
             this.uIsendingData1.AllowtoSyncData = false;
@@ -57,6 +108,8 @@ namespace SelleLio {
             this.uiYearMoney1.TabIndex = 0;
             // Pfrm_ListDehyari
             this.ClientSize = new System.Drawing.Size(973, 551);
+            this.Controls.Add(this.uiErrShowLog1);
+            this.Controls.Add(this.buttonSend);
             this.Controls.Add(this.uIsendingData1);
             this.Controls.Add(this.uiYearMoney1);
             this.DoubleBuffered = true;

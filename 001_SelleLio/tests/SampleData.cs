@@ -1,7 +1,10 @@
 using System;
 using System.IO;
+using System.Linq;
+using System.Threading;
 using System.Windows.Forms;
 using Mono.Data.Sqlite;
+using StubServers;
 using Xunit;
 
 [assembly: CollectionBehavior(DisableTestParallelization = true)]
@@ -39,6 +42,44 @@ namespace SelleLio.Tests
         public void Dispose()
         {
             Directory.Delete(Folder, true);
+        }
+    }
+
+    /// <summary>The stand-in servers at the addresses of the tests' App.config.</summary>
+    public class ServersFixture : IDisposable
+    {
+        public readonly Servers Servers = new Servers("http://127.0.0.1:8092/", "YOUR_USERNAME", "YOUR_PASSWORD");
+
+        public ServersFixture()
+        {
+            Servers.Start();
+        }
+
+        public void Dispose()
+        {
+            Servers.Stop();
+        }
+
+        /// <summary>Lets the program's web answers arrive on this thread, as in the program's message loop.</summary>
+        public static void UseMessageLoop()
+        {
+            SynchronizationContext.SetSynchronizationContext(new WindowsFormsSynchronizationContext());
+        }
+
+        public static void WaitFor(Func<bool> done)
+        {
+            DateTime end = DateTime.Now.AddSeconds(20);
+            while (!done())
+            {
+                Assert.True(DateTime.Now < end, "timed out");
+                Application.DoEvents();
+                Thread.Sleep(10);
+            }
+        }
+
+        public static void Click(PG_GeneralUI.UC_Grid grid, DevComponents.DotNetBar.ButtonItem item)
+        {
+            ((Button)grid.ButtonBarGrid.Controls.Cast<Control>().First(c => c.Tag == item)).PerformClick();
         }
     }
 

@@ -157,7 +157,7 @@ namespace DevComponents.DotNetBar
 
         internal override IEnumerable<Control> CreateViews()
         {
-            View = new Button { AutoSize = true, Text = CommandParameter as string ?? Text ?? Name, Tag = this };
+            View = new Button { AutoSize = true, Margin = new Padding(1), Text = CommandParameter as string ?? Text ?? Name, Tag = this };
             View.Click += delegate
             {
                 if (AutoCheckOnClick)
@@ -187,6 +187,12 @@ namespace DevComponents.DotNetBar
     /// <summary>Shows its items as controls, made anew at each EndInit.</summary>
     public class Bar : FlowLayoutPanel, ISupportInitialize
     {
+        public Bar()
+        {
+            WrapContents = false;
+            AutoScroll = true;
+        }
+
         public List<BaseItem> Items { get; } = new List<BaseItem>();
         public bool AntiAlias { get; set; }
         public ImageList Images { get; set; }

@@ -74,6 +74,8 @@ namespace Janus.Windows.GridEX
             TotalRowFormatStyle = new GridEXFormatStyle(totalRow);
             filterRow.TextChanged += delegate { ApplyFilter(FilterRowExpression()); };
             Grid.DataBindingComplete += delegate { ShowTotals(); };
+            Grid.RowsAdded += delegate { ShowTotals(); };
+            Grid.RowsRemoved += delegate { ShowTotals(); };
         }
 
         public GridEXTable RootTable { get; }

@@ -42,12 +42,8 @@ namespace SelleLio.BusinessEntity
         {
         }
         public int HeadLineCode { set; get; }
-        /// <summary>
-        /// float amounts lose precision on large values, unlike the decimal amounts used on
-        /// Transaction.
-        /// </summary>
-        public float Debtor { set; get; } 
-        public float Creditor { set; get; }
+        public decimal Debtor { set; get; } 
+        public decimal Creditor { set; get; }
          public string Description { set; get; } 
      }
 }

@@ -80,6 +80,7 @@ namespace SelleLio.UserInterFace
             _SerialLock = SerialLoock;
             _DbPath = Dbpath;
             _compId = CompanyID;
+            rowofVouncher = null;
             _roostaname = rowofListYearmony["namela"].ToString();
             _shahrestanname = rowofListYearmony["name"].ToString();
             _bakhshname = rowofListYearmony["email"].ToString();
@@ -105,7 +106,7 @@ namespace SelleLio.UserInterFace
 
             using (WebClient wc = new WebClient())
             {
-                Uri newResource = new Uri("http://service.example/api/GetcoustmersunItemBySerial/" + _SerialLock);
+                Uri newResource = new Uri(System.Configuration.ConfigurationManager.AppSettings["CustomerServiceURI"] + "api/GetcoustmersunItemBySerial/" + _SerialLock);
                 wc.Headers.Add("Content-Type", "application/json;charset=utf-8");
                 wc.Headers.Add("Accept:application/json");
                 wc.Headers.Add("Method", "GET");
@@ -126,7 +127,7 @@ namespace SelleLio.UserInterFace
                 var data = new Dictionary<string, string>
                         {{ "Username", "YOUR_USERNAME" }, { "Password", "YOUR_PASSWORD" }};
 
-                Uri newResource = new Uri("http://203.0.113.10:8091/api/auth/PostToken");
+                Uri newResource = new Uri(System.Configuration.ConfigurationManager.AppSettings["MinistryServerURI"] + "api/auth/PostToken");
                 wc.Headers.Add("Content-Type", "application/json;charset=utf-8");
                 wc.Headers.Add("Accept:application/json");
                 wc.Headers.Add("Method", "POST");
@@ -283,7 +284,7 @@ namespace SelleLio.UserInterFace
                 if (rowofVouncher["Date2"].ToString().Length == 6)
                 {
                     doc.FinancialYear = "13" + rowofVouncher["Date2"].ToString().Substring(0, 2);
-                    if (doc.FinancialYear=="00")
+                    if (doc.FinancialYear=="1300")
                        doc.FinancialYear = "1400";
                     vouncherMonth = int.Parse(rowofVouncher["Date2"].ToString().Substring(2, 2));
                     VouncherDay = int.Parse(rowofVouncher["Date2"].ToString().Substring(4, 2));                
@@ -308,14 +309,16 @@ namespace SelleLio.UserInterFace
                     SelleLio.BusinessEntity.DocDetails detail = new SelleLio.BusinessEntity.DocDetails();
                     detail.HeadLineCode = int.Parse(row["codeHesab"].ToString());
                     detail.Description = row["Sharh"].ToString();
-                    detail.Creditor = float.Parse(row["PARBes"].ToString());
-                    detail.Debtor = float.Parse(row["DARBed"].ToString());
+                    detail.Creditor = decimal.Parse(row["PARBes"].ToString());
+                    detail.Debtor = decimal.Parse(row["DARBed"].ToString());
                     doc.DocDetails.Add(detail);
                 }
 
                 _CurrentVouncherID = long.Parse(rowofVouncher["SAID2"].ToString());
                 DataPusher(doc);
             }
+            else
+                NextYearmonyToSync();
         }
         long? _CurrentVouncherID;
         string _DataTokenUser;
@@ -326,7 +329,7 @@ namespace SelleLio.UserInterFace
             {
                 using (WebClient wc = new WebClient())
                 {
-                    Uri Resource = new Uri("http://203.0.113.10:8091/api/Financial/PostAddDoc");
+                    Uri Resource = new Uri(System.Configuration.ConfigurationManager.AppSettings["MinistryServerURI"] + "api/Financial/PostAddDoc");
                     wc.Headers.Add("Accept:application/json");
                     wc.Headers.Add("Authorization", "Bearer " + _DataTokenUser);
                     wc.Headers.Add("Method", "POST");
