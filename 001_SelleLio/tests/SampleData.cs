@@ -83,6 +83,31 @@ namespace SelleLio.Tests
         }
     }
 
+    /// <summary>Closes each message box that the program shows while it lives, and counts them.</summary>
+    public sealed class MessageBoxCloser : IDisposable
+    {
+        readonly System.Windows.Forms.Timer timer = new System.Windows.Forms.Timer { Interval = 50 };
+        public int Closed;
+
+        public MessageBoxCloser()
+        {
+            timer.Tick += delegate
+            {
+                foreach (Form box in Application.OpenForms.Cast<Form>().Where(f => f.Modal).ToList())
+                {
+                    box.Close();
+                    Closed++;
+                }
+            };
+            timer.Start();
+        }
+
+        public void Dispose()
+        {
+            timer.Dispose();
+        }
+    }
+
     [CollectionDefinition("SampleData")]
     public class SampleDataCollection : ICollectionFixture<SampleData> { }
 }

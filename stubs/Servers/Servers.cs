@@ -53,7 +53,7 @@ namespace StubServers
 
         public void Stop()
         {
-            listener.Close();
+            listener.Stop();
         }
 
         void Serve()
