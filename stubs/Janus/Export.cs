@@ -28,10 +28,11 @@ namespace Janus.Windows.GridEX.Export
             using (XmlWriter writer = XmlWriter.Create(stream, new XmlWriterSettings { CloseOutput = false }))
             {
                 writer.WriteProcessingInstruction("mso-application", "progid=\"Excel.Sheet\"");
-                writer.WriteStartElement("Workbook", Ns);
-                writer.WriteStartElement("Worksheet", Ns);
-                writer.WriteAttributeString("Name", Ns, "Sheet1");
-                writer.WriteStartElement("Table", Ns);
+                writer.WriteStartElement("", "Workbook", Ns);
+                writer.WriteAttributeString("xmlns", "ss", null, Ns);
+                writer.WriteStartElement("", "Worksheet", Ns);
+                writer.WriteAttributeString("ss", "Name", Ns, "Sheet1");
+                writer.WriteStartElement("", "Table", Ns);
                 WriteRow(writer, columns.Select(c => (object)c.HeaderText));
                 foreach (DataGridViewRow row in GridEX.Grid.Rows)
                     WriteRow(writer, columns.Select(c => row.Cells[c.Index].Value));
@@ -41,13 +42,13 @@ namespace Janus.Windows.GridEX.Export
 
         static void WriteRow(XmlWriter writer, IEnumerable<object> values)
         {
-            writer.WriteStartElement("Row", Ns);
+            writer.WriteStartElement("", "Row", Ns);
             foreach (object value in values)
             {
                 TypeCode type = Convert.GetTypeCode(value);
-                writer.WriteStartElement("Cell", Ns);
-                writer.WriteStartElement("Data", Ns);
-                writer.WriteAttributeString("Type", Ns, type >= TypeCode.SByte && type <= TypeCode.Decimal ? "Number" : "String");
+                writer.WriteStartElement("", "Cell", Ns);
+                writer.WriteStartElement("", "Data", Ns);
+                writer.WriteAttributeString("ss", "Type", Ns, type >= TypeCode.SByte && type <= TypeCode.Decimal ? "Number" : "String");
                 writer.WriteString(Convert.ToString(value, CultureInfo.InvariantCulture));
                 writer.WriteEndElement();
                 writer.WriteEndElement();
