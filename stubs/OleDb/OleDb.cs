@@ -186,27 +186,34 @@ namespace System.Data.OleDb
         }
     }
 
-    [SqliteFunction(Name = "left", Arguments = 2, FuncType = FunctionType.Scalar)]
-    class JetLeft : SqliteFunction
+    /// <summary>Left and Right: Null for Null, else a part of the value's text.</summary>
+    abstract class JetTextFunction : SqliteFunction
     {
         public override object Invoke(object[] args)
         {
             if (args[0] is DBNull)
                 return DBNull.Value;
-            string text = Convert.ToString(args[0], CultureInfo.InvariantCulture);
-            return text.Substring(0, Math.Min(text.Length, Convert.ToInt32(args[1])));
+            return Cut(Convert.ToString(args[0], CultureInfo.InvariantCulture), Convert.ToInt32(args[1]));
+        }
+
+        protected abstract string Cut(string text, int length);
+    }
+
+    [SqliteFunction(Name = "left", Arguments = 2, FuncType = FunctionType.Scalar)]
+    class JetLeft : JetTextFunction
+    {
+        protected override string Cut(string text, int length)
+        {
+            return text.Substring(0, Math.Min(text.Length, length));
         }
     }
 
     [SqliteFunction(Name = "right", Arguments = 2, FuncType = FunctionType.Scalar)]
-    class JetRight : SqliteFunction
+    class JetRight : JetTextFunction
     {
-        public override object Invoke(object[] args)
+        protected override string Cut(string text, int length)
         {
-            if (args[0] is DBNull)
-                return DBNull.Value;
-            string text = Convert.ToString(args[0], CultureInfo.InvariantCulture);
-            return text.Substring(Math.Max(0, text.Length - Convert.ToInt32(args[1])));
+            return text.Substring(Math.Max(0, text.Length - length));
         }
     }
 
