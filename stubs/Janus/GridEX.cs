@@ -1,7 +1,8 @@
 // Stand-in for Janus.Windows.GridEX, a commercial WinForms grid that no registry serves: a
-// DataGridView with a group-by box, a filter row and a total row above and below it, and only the
-// members that PGGeneralUI and SelleLio use.
+// DataGridView with a group-by box, a filter row and a total row (the number of records) above and
+// below it, and only the members that PGGeneralUI and SelleLio use.
 using System;
+using System.Collections;
 using System.ComponentModel;
 using System.Data;
 using System.Drawing;
@@ -65,6 +66,7 @@ namespace Janus.Windows.GridEX
         readonly TextBox filterRow = new TextBox { Dock = DockStyle.Top };
         readonly Label totalRow = new Label { Dock = DockStyle.Bottom };
         FilterMode filterMode = FilterMode.Automatic;
+        IBindingList boundList;
         InheritableBoolean totalRowShown = InheritableBoolean.True;
 
         public GridEX()
@@ -73,9 +75,6 @@ namespace Janus.Windows.GridEX
             RootTable = new GridEXTable(Grid);
             TotalRowFormatStyle = new GridEXFormatStyle(totalRow);
             filterRow.TextChanged += delegate { ApplyFilter(FilterRowExpression()); };
-            Grid.DataBindingComplete += delegate { ShowTotals(); };
-            Grid.RowsAdded += delegate { ShowTotals(); };
-            Grid.RowsRemoved += delegate { ShowTotals(); };
         }
 
         public GridEXTable RootTable { get; }
@@ -127,19 +126,26 @@ namespace Janus.Windows.GridEX
         public InheritableBoolean TotalRow
         {
             get { return totalRowShown; }
-            set { totalRowShown = value; totalRow.Visible = value == InheritableBoolean.True; ShowTotals(); }
+            set { totalRowShown = value; totalRow.Visible = value == InheritableBoolean.True; }
         }
 
         public object DataSource
         {
             get { return Grid.DataSource; }
-            set { Grid.DataSource = value; }
+            set { SetDataBinding(value, ""); }
         }
 
+        /// <summary>Shows the rows of the list, and their number in the total row.</summary>
         public void SetDataBinding(object dataSource, string dataMember)
         {
             Grid.DataMember = dataMember;
             Grid.DataSource = dataSource;
+            if (boundList != null)
+                boundList.ListChanged -= ShowTotal;
+            boundList = ListBindingHelper.GetList(dataSource, dataMember) as IBindingList;
+            if (boundList != null)
+                boundList.ListChanged += ShowTotal;
+            ShowTotal(null, null);
         }
 
         public void BeginInit() { }
@@ -170,12 +176,9 @@ namespace Janus.Windows.GridEX
                 .Select(c => "Convert([" + c.DataPropertyName + "], 'System.String') LIKE '%" + text + "%'"));
         }
 
-        void ShowTotals()
+        void ShowTotal(object sender, ListChangedEventArgs e)
         {
-            var sums = Grid.Columns.Cast<DataGridViewColumn>()
-                .Where(c => c.Visible && c.ValueType != null && Type.GetTypeCode(c.ValueType) >= TypeCode.SByte && Type.GetTypeCode(c.ValueType) <= TypeCode.Decimal)
-                .Select(c => c.HeaderText + ": " + Grid.Rows.Cast<DataGridViewRow>().Sum(r => r.Cells[c.Index].Value is DBNull || r.Cells[c.Index].Value == null ? 0 : Convert.ToDecimal(r.Cells[c.Index].Value)));
-            totalRow.Text = Grid.Rows.Count + "   " + string.Join("   ", sums);
+            totalRow.Text = (ListBindingHelper.GetList(Grid.DataSource, Grid.DataMember) as ICollection)?.Count.ToString();
         }
     }
 
