@@ -41,7 +41,8 @@ namespace SelleLio.Tests
 
         public void Dispose()
         {
-            Directory.Delete(Folder, true);
+            if (Directory.Exists(Folder))
+                Directory.Delete(Folder, true);
         }
     }
 
