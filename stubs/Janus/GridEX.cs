@@ -68,6 +68,7 @@ namespace Janus.Windows.GridEX
         FilterMode filterMode = FilterMode.Automatic;
         IBindingList boundList;
         InheritableBoolean totalRowShown = InheritableBoolean.True;
+        bool groupByBoxShown;
 
         public GridEX()
         {
@@ -112,8 +113,8 @@ namespace Janus.Windows.GridEX
 
         public bool GroupByBoxVisible
         {
-            get { return groupByBox.Visible; }
-            set { groupByBox.Visible = value; }
+            get { return groupByBoxShown; }
+            set { groupByBoxShown = value; groupByBox.Visible = value; }
         }
 
         /// <summary>Automatic shows the filter row, a text box that keeps the rows holding its text.</summary>
