@@ -58,7 +58,6 @@ namespace SelleLio.Tests
         [Fact]
         public void VouchersOfTwoYearsReachTheMinistryAndAreMarkedSent()
         {
-            SampleData.Execute("V2_1400.NORTALIX", "UPDATE [1115] SET SaidServer = NULL");
             ServersFixture.UseMessageLoop();
             sync.StartSync(Years("Years = 1399 OR FieldT1 = '14002'"), "SERIAL", ref errors);
             Assert.Equal(new[] { "2", "0", "2" }, new[] { Counter("labelTotalSanad"), Counter("labelSended"), Counter("labelInQuee") });
@@ -67,19 +66,18 @@ namespace SelleLio.Tests
             ServersFixture.WaitFor(() => errors.Count == 2);
             Assert.Equal(2, servers.Documents.Count);
             GoOnBehindTheLicenceCheck(2);
-            ServersFixture.WaitFor(() => servers.Documents.Count == 5 && Counter("labelInQuee") == "0");
+            ServersFixture.WaitFor(() => servers.Documents.Count == 4 && Counter("labelInQuee") == "0");
 
             Assert.Equal(new[]
             {
                 "V1 1399 2020-04-03 12340:123456789:0 1:0:123456789",
                 "V1 1399 2020-05-09 45670:5000000:0 30002:0:5000000",
-                "V2 1400 2021-03-25 1:9000000:0 30002:0:9000000",
                 "V2 1400 2021-03-30 45670:320000:0 1:0:320000",
                 "V2 1400 2021-06-10 12340:1500000:0 1:0:1500000",
             }, servers.Documents.Select(Summary));
             string today = DateTime.Today.ToString("yyyy-MM-dd");
             Assert.Equal("1001 " + today + ",1002 " + today, SampleData.Execute("V1_1399.NORTALIX", "SELECT group_concat(SaidServer || ' ' || SyncLastDate) FROM [1115] WHERE FieldN4 <> 2"));
-            Assert.Equal("1003,1004,1005", SampleData.Execute("V2_1400.NORTALIX", "SELECT group_concat(SaidServer) FROM [1115]"));
+            Assert.Equal("610,1003,1004", SampleData.Execute("V2_1400.NORTALIX", "SELECT group_concat(SaidServer) FROM [1115]"));
         }
 
         [Fact]

@@ -275,9 +275,10 @@ namespace SelleLio.UserInterFace
             }
 
 
-            if (vouncher.DataSet.Tables["TblVouncher"].Rows.Count > 0)
+            DataRow[] queue = vouncher.DataSet.Tables["TblVouncher"].Select(" ((SaidServer) Is Null) ");
+            if (queue.Length > 0)
             {
-                rowofVouncher= vouncher.DataSet.Tables["TblVouncher"].Rows[0];
+                rowofVouncher= queue[0];
                 SelleLio.BusinessEntity.DocForInsert doc = new SelleLio.BusinessEntity.DocForInsert();
                 doc.Description = rowofVouncher["Sharh"].ToString();
                 int vouncherMonth,VouncherDay;
