@@ -100,6 +100,33 @@ namespace SelleLio.Tests
         }
 
         [Fact]
+        public void RefusedOrFailedDocumentLogsItsErrorAndStaysUnsent()
+        {
+            ServersFixture.UseMessageLoop();
+            sync.StartSync(Years("Years = 1399"), "SERIAL", ref errors);
+            ServersFixture.WaitFor(() => errors.Count == 1);
+            typeof(UISyncData).GetField("_DataTokenUser", BindingFlags.NonPublic | BindingFlags.Instance).SetValue(sync, "a token the server no longer accepts");
+            MethodInfo send = typeof(UISyncData).GetMethod("BackgroundProcessLogicMethod", BindingFlags.NonPublic | BindingFlags.Instance);
+            send.Invoke(sync, null);
+            ServersFixture.WaitFor(() => errors.Count == 2);
+            Assert.Equal("ارسال سند به سرور وزارت خانه انجام نشد.Forbidden", errors[1].errdescription);
+
+            servers.Stop();
+            try
+            {
+                send.Invoke(sync, null);
+                ServersFixture.WaitFor(() => errors.Count == 3);
+                Assert.StartsWith("ارسال سند به سرور وزارت خانه انجام نشد.", errors[2].errdescription);
+            }
+            finally
+            {
+                servers.Start();
+            }
+            Assert.Empty(servers.Documents);
+            Assert.Equal("2", Counter("labelInQuee"));
+        }
+
+        [Fact]
         public void SendLeavesOutAYearWithOutOfDateCodingAndLogsTheErrors()
         {
             ServersFixture.UseMessageLoop();

@@ -350,7 +350,7 @@ namespace SelleLio.UserInterFace
             {
                 if (e.Error != null)
                 {
-                    //Handle the error
+                    addErr(new Dummyinfo() { errdescription = "ارسال سند به سرور وزارت خانه انجام نشد." + e.Error.Message, Roostaname = _roostaname, Yearmoney = _salemali.ToString() });
                     return;
                 }
                 if (e.Result != null && !string.IsNullOrEmpty(e.Result))
@@ -363,8 +363,9 @@ namespace SelleLio.UserInterFace
                         SendDataToserver();
                         InitializeProgress();
                     }
-                    else if (Resutset.StatusCode == 403)
+                    else
                     {
+                        addErr(new Dummyinfo() { errdescription = "ارسال سند به سرور وزارت خانه انجام نشد." + Resutset.Message, Roostaname = _roostaname, Yearmoney = _salemali.ToString() });
                     }
                 }
             }
