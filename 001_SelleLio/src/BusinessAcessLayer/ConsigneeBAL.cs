@@ -86,7 +86,7 @@ namespace SelleLio.BusinessAcessLayer
 
             using (HttpClient client = new HttpClient())
             {
-                HttpResponseMessage responseResult = await client.DeleteAsync(string.Format("{0}/{1}", URI, consignee.ConsigneeID));
+                await client.DeleteAsync(string.Format("{0}/{1}", URI, consignee.ConsigneeID));
             }
             return true;
         }

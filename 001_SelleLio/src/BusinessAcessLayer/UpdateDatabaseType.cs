@@ -93,10 +93,8 @@ namespace SelleLio.BusinessAcessLayer
          /// </summary>
          public void UpdateDatabase(string StrConStr)
          {
-             string cnnstr = StrConStr;
-             
-                DoesFieldExist("1115", "SaidServer", cnnstr, "Text(50)", true);
-                DoesFieldExist("1115", "SyncLastDate", cnnstr, "datetime", true);
+                DoesFieldExist("1115", "SaidServer", StrConStr, "Text(50)", true);
+                DoesFieldExist("1115", "SyncLastDate", StrConStr, "datetime", true);
          }
     }
 }

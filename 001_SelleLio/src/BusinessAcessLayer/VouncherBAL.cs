@@ -31,7 +31,7 @@ namespace SelleLio.BusinessAcessLayer
        {
            // DbPath is appended straight to the application folder, so it must begin with a path
            // separator.
-           con.ConnectionString = "Provider = Microsoft.jet.OLEDB.4.0;Data Source =" + Application.StartupPath.ToString() + DbPath +
+           con.ConnectionString = "Provider = Microsoft.jet.OLEDB.4.0;Data Source =" + Application.StartupPath + DbPath +
                 ";Persist Security Info = True;Jet OLEDB:Database Password =\"<DB_PASSWORD>\"";
 
            UpdateDatabaseType UD = new UpdateDatabaseType();
@@ -136,7 +136,7 @@ Environment.NewLine + "WHERE((([1115].SAID2)=?))";
              List<Dummyinfo> tarikhErrorForSend = new List<Dummyinfo>();
 
 
-            con.ConnectionString = "Provider = Microsoft.jet.OLEDB.4.0;Data Source =" + Application.StartupPath.ToString() + Dbpath +
+            con.ConnectionString = "Provider = Microsoft.jet.OLEDB.4.0;Data Source =" + Application.StartupPath + Dbpath +
                  ";Persist Security Info = True;Jet OLEDB:Database Password =\"<DB_PASSWORD>\"";
             
             UpdateDatabaseType UD = new UpdateDatabaseType();
@@ -148,7 +148,6 @@ Environment.NewLine + "WHERE(([T_up].Updated)=4)";
                 OleDbCommand com = new OleDbCommand(Query, con);
                 com.CommandType = CommandType.Text;
 
-                string IsUpdate = "";
                 con.Open();
                 object DoUpdate = com.ExecuteScalar();
                 con.Close();
@@ -161,8 +160,7 @@ Environment.NewLine + "WHERE(([T_up].Updated)=4)";
                         });
                 else
                 {
-                    IsUpdate = DoUpdate.ToString();
-                    if (IsUpdate != "4")
+                    if (DoUpdate.ToString() != "4")
                         tarikhErrorForSend.Add(new Dummyinfo()
                         {          
                             errdescription = "کدینگ بودجه برای این دوره مالی بروز نمی باشد. لطفا نرم افزار حسابداری را اجرا وارد دوره مربوطه شده و سندهای نامعتبر را اصلاح نمایید."
@@ -203,7 +201,6 @@ Environment.NewLine + "WHERE((([12].noteErorrB)Is Not Null))";
             OleDbCommand com = new OleDbCommand(Query, con);
             com.CommandType = CommandType.Text;
 
-            string isExist = "";
             con.Open();
             object IsCountOfTRAID = com.ExecuteScalar();
             con.Close();
@@ -211,8 +208,7 @@ Environment.NewLine + "WHERE((([12].noteErorrB)Is Not Null))";
                 return false;
             else
             {
-                isExist = IsCountOfTRAID.ToString();
-                if (isExist != "0")
+                if (IsCountOfTRAID.ToString() != "0")
                     return false;
             }
             return true;

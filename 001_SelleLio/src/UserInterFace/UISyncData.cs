@@ -203,7 +203,7 @@ namespace SelleLio.UserInterFace
             if (e.Result != null && !string.IsNullOrEmpty(e.Result))
             {
                 var prettyJson = Newtonsoft.Json.Linq.JToken.Parse(e.Result).ToString();
-                TokenData Resutset = (TokenData)JsonConvert.DeserializeObject<TokenData>(prettyJson);
+                TokenData Resutset = JsonConvert.DeserializeObject<TokenData>(prettyJson);
 
                 if (Resutset != null)
                 {
@@ -247,7 +247,6 @@ namespace SelleLio.UserInterFace
 
         private void BackgroundProcessLogicMethod()
         {
-            var allqueue = vouncher.DataSet.Tables["TblVouncher"].Select(" ((SaidServer) Is Null) ");
             SendDataToserver();
             if (int.Parse(labelInQuee.Text) > 0)
             {
@@ -298,10 +297,8 @@ namespace SelleLio.UserInterFace
                     doc.FinancialYear = rowofVouncher["Date2"].ToString().Substring(0, 4);
                 }
                 
-                PersianCalendar _Pc = new PersianCalendar();
-                DateTime _CurrentDate = new DateTime(int.Parse(doc.FinancialYear), vouncherMonth, VouncherDay,_Pc);
                 doc.VillageCode = _VillageCode;
-                doc.DocDate = _CurrentDate;
+                doc.DocDate = new DateTime(int.Parse(doc.FinancialYear), vouncherMonth, VouncherDay, new PersianCalendar());
 
 
                 DataTable itemvounchers = vouncher.GetListItemVouncher( int.Parse(rowofVouncher["SAID2"].ToString()));
@@ -356,7 +353,7 @@ namespace SelleLio.UserInterFace
                 if (e.Result != null && !string.IsNullOrEmpty(e.Result))
                 {
                     var prettyJson = Newtonsoft.Json.Linq.JToken.Parse(e.Result).ToString();
-                    TokenData Resutset = (TokenData)JsonConvert.DeserializeObject<TokenData>(prettyJson);
+                    TokenData Resutset = JsonConvert.DeserializeObject<TokenData>(prettyJson);
                     if (Resutset.StatusCode == 200)
                     {
                         vouncher.UpdateVouncher(_CurrentVouncherID, Resutset.Data);

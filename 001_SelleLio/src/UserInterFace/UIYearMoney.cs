@@ -92,7 +92,7 @@ namespace SelleLio.UserInterFace
         {
             TreeNode Doreha = new TreeNode();
             OleDbConnection con = new OleDbConnection();
-            con.ConnectionString = "Provider = Microsoft.Jet.OLEDB.4.0;Data Source ='" + Application.StartupPath.ToString() +
+            con.ConnectionString = "Provider = Microsoft.Jet.OLEDB.4.0;Data Source ='" + Application.StartupPath +
                "\\Data\\DataLSetting.NORTALIX';Persist Security Info = True;Jet OLEDB:Database Password =\"<DB_PASSWORD>\"";
 
             // Rows are ordered by name, company id, NameLa and year so the grouping loop below can
@@ -134,7 +134,7 @@ namespace SelleLio.UserInterFace
                TreeNode MaliYear= new TreeNode(dr["Years"].ToString());
                // The leaf's Tag is the relative database path that VouncherBAL appends to the
                // application folder.
-               MaliYear.Tag =(object) dr["Adress"].ToString();
+               MaliYear.Tag = dr["Adress"].ToString();
                 Color nodecolor = MaliYear.ForeColor;
                 // Opens each year's database while the tree is filled, so load time grows with the
                 // number of years.
