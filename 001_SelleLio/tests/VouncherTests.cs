@@ -24,11 +24,11 @@ namespace SelleLio.Tests
         [Fact]
         public void HeadersTotalTheirLinesAndLeaveOutFieldN4Of2()
         {
-            vouncher.GetHeaderListVouncher_Clinet(1399, "14001", "\\Data\\V1_1399.NORTALIX");
+            vouncher.GetHeaderListVouncher_Client(1399, "14001", "\\Data\\V1_1399.NORTALIX");
             Assert.Equal(new[] { "1:123456789:123456789", "2:5000000:5000000" },
                 Headers().Rows.Cast<DataRow>().Select(r => r["SAID2"] + ":" + decimal.Parse(r["SumOfDARBed"].ToString()) + ":" + decimal.Parse(r["SumOfPARBes"].ToString())));
             // Filling again replaces the rows.
-            vouncher.GetHeaderListVouncher_Clinet(1399, "14001", "\\Data\\V1_1399.NORTALIX");
+            vouncher.GetHeaderListVouncher_Client(1399, "14001", "\\Data\\V1_1399.NORTALIX");
             Assert.Equal(2, Headers().Rows.Count);
         }
 
@@ -39,7 +39,7 @@ namespace SelleLio.Tests
             SampleData.Execute("V1_1399.NORTALIX", "INSERT INTO [12] (SAID2, GOID, HESABID, THESABID, DARBed, PARBes) VALUES " +
                 "(9, '7', 41205, NULL, 1, 0), (9, '7', 7101234, NULL, 2, 0), (9, '7', 512345, NULL, 3, 0), " +
                 "(9, '4', 41205, 4120001, 0, 4), (9, '6', 512345, 71000003, 0, 5), (9, '5', 512345, 51230002, 0, 6)");
-            vouncher.GetHeaderListVouncher_Clinet(1399, "14001", "\\Data\\V1_1399.NORTALIX");
+            vouncher.GetHeaderListVouncher_Client(1399, "14001", "\\Data\\V1_1399.NORTALIX");
             DataTable lines = vouncher.GetListItemVouncher(9);
             Assert.Equal(new[] { 500, 12340, 34500, 1, 3, 30002 }, lines.Rows.Cast<DataRow>().Select(r => int.Parse(r["codeHesab"].ToString())));
             Assert.Equal(new[] { "1:0", "2:0", "3:0", "0:4", "0:5", "0:6" }, lines.Rows.Cast<DataRow>().Select(r => decimal.Parse(r["DARBed"].ToString()) + ":" + decimal.Parse(r["PARBes"].ToString())));
@@ -48,7 +48,7 @@ namespace SelleLio.Tests
         [Fact]
         public void UpdateVouncherStoresTheServerNumberAndToday()
         {
-            vouncher.GetHeaderListVouncher_Clinet(1399, "14001", "\\Data\\V1_1399.NORTALIX");
+            vouncher.GetHeaderListVouncher_Client(1399, "14001", "\\Data\\V1_1399.NORTALIX");
             vouncher.UpdateVouncher(2, "7788");
             Assert.Equal("7788", Headers().Select("SAID2 = 2")[0]["SaidServer"]);
             Assert.Equal(DBNull.Value, Headers().Select("SAID2 = 1")[0]["SaidServer"]);

@@ -38,8 +38,8 @@ namespace SelleLio.BusinessAcessLayer
             HttpResponseMessage responseResult;
             using (HttpClient client = new HttpClient())
             {
-                var serializedProduct = JsonConvert.SerializeObject(consignee);
-                var content = new StringContent(serializedProduct, Encoding.UTF8, "application/json");
+                var serializedConsignee = JsonConvert.SerializeObject(consignee);
+                var content = new StringContent(serializedConsignee, Encoding.UTF8, "application/json");
 
                 responseResult = await client.PostAsync(URI, content);
               
@@ -63,8 +63,8 @@ namespace SelleLio.BusinessAcessLayer
             HttpResponseMessage responseResult;
             using (HttpClient client = new HttpClient())
             {
-                var serializedProduct = JsonConvert.SerializeObject(consignee);
-                var content = new StringContent(serializedProduct, Encoding.UTF8, "application/json");
+                var serializedConsignee = JsonConvert.SerializeObject(consignee);
+                var content = new StringContent(serializedConsignee, Encoding.UTF8, "application/json");
 
 
                 responseResult = await client.PutAsync(string.Format("{0}/{1}", URI, consignee.ConsigneeID), content);
@@ -104,8 +104,8 @@ namespace SelleLio.BusinessAcessLayer
                 {
                     if (response.IsSuccessStatusCode)
                     {
-                        string productJsonString = await response.Content.ReadAsStringAsync();
-                        consignee = JsonConvert.DeserializeObject<ConsigneeEntity>(productJsonString);
+                        string consigneeJsonString = await response.Content.ReadAsStringAsync();
+                        consignee = JsonConvert.DeserializeObject<ConsigneeEntity>(consigneeJsonString);
 
                     }
                     else
@@ -137,8 +137,8 @@ namespace SelleLio.BusinessAcessLayer
                 {
                     if (response.IsSuccessStatusCode)
                     {
-                        string productJsonString = await response.Content.ReadAsStringAsync();
-                        consigneeEntities = JsonConvert.DeserializeObject<ConsigneeEntity[]>(productJsonString).ToList();
+                        string consigneesJsonString = await response.Content.ReadAsStringAsync();
+                        consigneeEntities = JsonConvert.DeserializeObject<ConsigneeEntity[]>(consigneesJsonString).ToList();
                     }
                 }
             }

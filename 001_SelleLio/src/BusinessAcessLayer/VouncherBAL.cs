@@ -12,7 +12,7 @@ namespace SelleLio.BusinessAcessLayer
 {
    /// <summary>
    /// Reads and updates vouchers in one year's Jet database; the connection string set by
-   /// GetHeaderListVouncher_Clinet or CheckDoreMaliForCodingBudget is reused by the other methods.
+   /// GetHeaderListVouncher_Client or CheckDoreMaliForCodingBudget is reused by the other methods.
    /// </summary>
    public class VouncherBAL
     {
@@ -27,7 +27,7 @@ namespace SelleLio.BusinessAcessLayer
        {
            connection = new ConnectionAccess();
         }
-       public void GetHeaderListVouncher_Clinet(int? salemali, string compId,string DbPath)
+       public void GetHeaderListVouncher_Client(int? salemali, string compId,string DbPath)
        {
            // DbPath is appended straight to the application folder, so it must begin with a path
            // separator.
@@ -133,7 +133,7 @@ Environment.NewLine + "WHERE((([1115].SAID2)=?))";
         /// </summary>
         public IList<Dummyinfo> CheckDoreMaliForCodingBudget(int salemali, string DehRoostaname, string Dbpath)
         {
-             List<Dummyinfo> tarikhErrorForSend = new List<Dummyinfo>();
+             List<Dummyinfo> codingErrors = new List<Dummyinfo>();
 
 
             con.ConnectionString = "Provider = Microsoft.jet.OLEDB.4.0;Data Source =" + Application.StartupPath + Dbpath +
@@ -152,7 +152,7 @@ Environment.NewLine + "WHERE(([T_up].Updated)=4)";
                 object DoUpdate = com.ExecuteScalar();
                 con.Close();
                 if (DoUpdate == null)
-                        tarikhErrorForSend.Add(new Dummyinfo()
+                        codingErrors.Add(new Dummyinfo()
                         {
                             errdescription = "کدینگ بودجه برای این دوره مالی بروز نمی باشد. لطفا نرم افزار حسابداری را اجرا وارد دوره مربوطه شده و سندهای نامعتبر را اصلاح نمایید."
                             , Yearmoney = salemali.ToString()
@@ -161,7 +161,7 @@ Environment.NewLine + "WHERE(([T_up].Updated)=4)";
                 else
                 {
                     if (DoUpdate.ToString() != "4")
-                        tarikhErrorForSend.Add(new Dummyinfo()
+                        codingErrors.Add(new Dummyinfo()
                         {          
                             errdescription = "کدینگ بودجه برای این دوره مالی بروز نمی باشد. لطفا نرم افزار حسابداری را اجرا وارد دوره مربوطه شده و سندهای نامعتبر را اصلاح نمایید."
                             , Yearmoney = salemali.ToString()
@@ -169,7 +169,7 @@ Environment.NewLine + "WHERE(([T_up].Updated)=4)";
                         });
                     else
                         if (!CheckForNotAllowedRow())
-                            tarikhErrorForSend.Add(new Dummyinfo()
+                            codingErrors.Add(new Dummyinfo()
                             {
                                 errdescription = "کدینگ بودجه برای این دوره مالی بروز نمی باشد. لطفا نرم افزار حسابداری را اجرا وارد دوره مربوطه شده و سندهای نامعتبر را اصلاح نمایید."
                                 ,
@@ -179,7 +179,7 @@ Environment.NewLine + "WHERE(([T_up].Updated)=4)";
                 }
             }
             else
-                    tarikhErrorForSend.Add(new Dummyinfo()
+                    codingErrors.Add(new Dummyinfo()
                     {
                         errdescription = "کدینگ بودجه برای این دوره مالی بروز نمی باشد. لطفا نرم افزار حسابداری را اجرا وارد دوره مربوطه شده و سندهای نامعتبر را اصلاح نمایید."
                         ,
@@ -187,7 +187,7 @@ Environment.NewLine + "WHERE(([T_up].Updated)=4)";
                         Roostaname = DehRoostaname
                     });
            
-            return tarikhErrorForSend;
+            return codingErrors;
         }
 
         /// <summary>

@@ -21,7 +21,7 @@ namespace SelleLio.UserInterFace
         {
             try
             {
-                SelleLio.BusinessAcessLayer.ConsigneeBAL obj = new SelleLio.BusinessAcessLayer.ConsigneeBAL();
+                SelleLio.BusinessAcessLayer.ConsigneeBAL consigneeBAL = new SelleLio.BusinessAcessLayer.ConsigneeBAL();
                 circularProgress1.Visible = true;
                 circularProgress1.IsRunning = true;
 
@@ -31,7 +31,7 @@ namespace SelleLio.UserInterFace
 
                 // Awaiting keeps the rest of the method on the UI thread, so the grid can be bound
                 // directly afterwards.
-                var entities = await obj.GetAllConsignees();
+                var entities = await consigneeBAL.GetAllConsignees();
 
                 this.GridEX_Main.SetDataBinding(entities, "");
 

@@ -84,7 +84,7 @@ namespace SelleLio.UserInterFace
             _roostaname = rowofListYearmony["namela"].ToString();
             _shahrestanname = rowofListYearmony["name"].ToString();
             _bakhshname = rowofListYearmony["email"].ToString();
-            vouncher.GetHeaderListVouncher_Clinet(_salemali, _compId, _DbPath);
+            vouncher.GetHeaderListVouncher_Client(_salemali, _compId, _DbPath);
             labelErrortext.Text = "";
             InitializeProgress();
             CheckForAutorize();
@@ -203,20 +203,20 @@ namespace SelleLio.UserInterFace
             if (e.Result != null && !string.IsNullOrEmpty(e.Result))
             {
                 var prettyJson = Newtonsoft.Json.Linq.JToken.Parse(e.Result).ToString();
-                TokenData Resutset = JsonConvert.DeserializeObject<TokenData>(prettyJson);
+                TokenData Resultset = JsonConvert.DeserializeObject<TokenData>(prettyJson);
 
-                if (Resutset != null)
+                if (Resultset != null)
                 {
-                    if (!string.IsNullOrEmpty(Resutset.Data))
+                    if (!string.IsNullOrEmpty(Resultset.Data))
                     {
                         AllowtoSyncData = true;
-                        _DataTokenUser = Resutset.Data;
+                        _DataTokenUser = Resultset.Data;
                         BackgroundProcessLogicMethod();
                         return;
                     }
                     else
                     {
-                        addErr(new Dummyinfo() { errdescription = "InValid DataLoginToken" + Resutset.Message, Roostaname = _roostaname, Yearmoney = _salemali.ToString() });
+                        addErr(new Dummyinfo() { errdescription = "InValid DataLoginToken" + Resultset.Message, Roostaname = _roostaname, Yearmoney = _salemali.ToString() });
                         AllowtoSyncData = false;
                         return;
                     }
@@ -332,8 +332,8 @@ namespace SelleLio.UserInterFace
                     wc.Headers.Add("Authorization", "Bearer " + _DataTokenUser);
                     wc.Headers.Add("Method", "POST");
                     wc.UploadStringCompleted += new UploadStringCompletedEventHandler(Callback);
-                    var dataloginjson = Newtonsoft.Json.JsonConvert.SerializeObject(doc);
-                    wc.UploadStringAsync(Resource, dataloginjson);
+                    var docjson = Newtonsoft.Json.JsonConvert.SerializeObject(doc);
+                    wc.UploadStringAsync(Resource, docjson);
                 }
             }
             catch (Exception )
@@ -353,16 +353,16 @@ namespace SelleLio.UserInterFace
                 if (e.Result != null && !string.IsNullOrEmpty(e.Result))
                 {
                     var prettyJson = Newtonsoft.Json.Linq.JToken.Parse(e.Result).ToString();
-                    TokenData Resutset = JsonConvert.DeserializeObject<TokenData>(prettyJson);
-                    if (Resutset.StatusCode == 200)
+                    TokenData Resultset = JsonConvert.DeserializeObject<TokenData>(prettyJson);
+                    if (Resultset.StatusCode == 200)
                     {
-                        vouncher.UpdateVouncher(_CurrentVouncherID, Resutset.Data);
+                        vouncher.UpdateVouncher(_CurrentVouncherID, Resultset.Data);
                         SendDataToserver();
                         InitializeProgress();
                     }
                     else
                     {
-                        addErr(new Dummyinfo() { errdescription = "ارسال سند به سرور وزارت خانه انجام نشد." + Resutset.Message, Roostaname = _roostaname, Yearmoney = _salemali.ToString() });
+                        addErr(new Dummyinfo() { errdescription = "ارسال سند به سرور وزارت خانه انجام نشد." + Resultset.Message, Roostaname = _roostaname, Yearmoney = _salemali.ToString() });
                     }
                 }
             }

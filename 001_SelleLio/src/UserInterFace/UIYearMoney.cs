@@ -90,7 +90,7 @@ namespace SelleLio.UserInterFace
         /// </summary>
         public  void Fill()
         {
-            TreeNode Doreha = new TreeNode();
+            TreeNode Shahrestan = new TreeNode();
             OleDbConnection con = new OleDbConnection();
             con.ConnectionString = "Provider = Microsoft.Jet.OLEDB.4.0;Data Source ='" + Application.StartupPath +
                "\\Data\\DataLSetting.NORTALIX';Persist Security Info = True;Jet OLEDB:Database Password =\"<DB_PASSWORD>\"";
@@ -110,26 +110,26 @@ namespace SelleLio.UserInterFace
             // start as DBNull until a year is checked.
             _ListDehyariha.Columns.Add("ErsalWeb", typeof(bool));
             _ListDehyariha.Columns.Add("VillageCode", typeof(string));
-            string RoostaName = "";
-            string MaliName="";
+            string ShahrestanName = "";
+            string RoostaCompId="";
            TreeNode Roosta=new TreeNode();
             foreach (DataRow dr in _ListDehyariha.Rows)
              {
                 // A new top node starts only when Name differs from the previous row, which relies
                 // on the ORDER BY above.
-                if (RoostaName != dr["Name"].ToString())
+                if (ShahrestanName != dr["Name"].ToString())
                  {
-                    Doreha = new TreeNode(dr["Name"].ToString());
-                    treeView1.Nodes.Add(Doreha);
+                    Shahrestan = new TreeNode(dr["Name"].ToString());
+                    treeView1.Nodes.Add(Shahrestan);
                  }
-                RoostaName = dr["Name"].ToString();
+                ShahrestanName = dr["Name"].ToString();
                 // A village node is keyed on fieldT1, and its Tag holds that value so year leaves
                 // can recover the company id through Parent.Tag.
-                if (MaliName != dr["fieldT1"].ToString())
+                if (RoostaCompId != dr["fieldT1"].ToString())
                 {
                     Roosta = new TreeNode(dr["NameLa"].ToString());
                     Roosta.Tag = dr["FieldT1"];
-                    Doreha.Nodes.Add(Roosta);
+                    Shahrestan.Nodes.Add(Roosta);
                 }
                TreeNode MaliYear= new TreeNode(dr["Years"].ToString());
                // The leaf's Tag is the relative database path that VouncherBAL appends to the
@@ -142,7 +142,7 @@ namespace SelleLio.UserInterFace
                 MaliYear.Text = ErsalText + MaliYear.Text;
                 MaliYear.ForeColor = nodecolor;
                 Roosta.Nodes.Add(MaliYear);
-                MaliName = dr["fieldT1"].ToString();
+                RoostaCompId = dr["fieldT1"].ToString();
 
              }
         }
@@ -155,7 +155,7 @@ namespace SelleLio.UserInterFace
         public string CheckForErsal(string Datapath,ref Color nodecolor)
          {
             VouncherBAL vounchers = new VouncherBAL();
-            vounchers.GetHeaderListVouncher_Clinet(null, "", Datapath);
+            vounchers.GetHeaderListVouncher_Client(null, "", Datapath);
             string allErsals = vounchers.DataSet.Tables["TblVouncher"].Rows.Count.ToString();
             // A voucher counts as sent when its SaidServer column is not null.
             string ArsalBeTafkik = vounchers.DataSet.Tables["TblVouncher"].Select(" (Not(SaidServer) Is Null) ").Length.ToString();
