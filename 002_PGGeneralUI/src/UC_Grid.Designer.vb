@@ -48,8 +48,8 @@ Partial Class UC_Grid
         Me.ButtonShowSelectedRow = New DevComponents.DotNetBar.ButtonItem()
         Me.ButtonItem3 = New DevComponents.DotNetBar.ButtonItem()
         Me.ButtonShowSelectColumn = New DevComponents.DotNetBar.ButtonItem()
-        Me.ButtonItem4 = New DevComponents.DotNetBar.ButtonItem()
-        Me.ButtonItem5 = New DevComponents.DotNetBar.ButtonItem()
+        Me.ButtonPreview = New DevComponents.DotNetBar.ButtonItem()
+        Me.ButtonExportExcel = New DevComponents.DotNetBar.ButtonItem()
         Me.ButtonBarGrid = New DevComponents.DotNetBar.Bar()
         Me.ItemContainerButtonBarGrid = New DevComponents.DotNetBar.ItemContainer()
         Me.ButtonRefreshgrid = New DevComponents.DotNetBar.ButtonItem()
@@ -192,7 +192,7 @@ Partial Class UC_Grid
         '
         Me.ItemContainer1.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
         Me.ItemContainer1.Name = "ItemContainer1"
-        Me.ItemContainer1.SubItems.AddRange(New DevComponents.DotNetBar.BaseItem() {Me.ButtonRefresh, Me.ButtonShowGroup, Me.ButtonShowFilter, Me.ButtonShowFilterPanel, Me.ButtonShowTotal, Me.ButtonShowSelectedRow, Me.ButtonItem3, Me.ButtonShowSelectColumn, Me.ButtonItem4, Me.ButtonItem5})
+        Me.ItemContainer1.SubItems.AddRange(New DevComponents.DotNetBar.BaseItem() {Me.ButtonRefresh, Me.ButtonShowGroup, Me.ButtonShowFilter, Me.ButtonShowFilterPanel, Me.ButtonShowTotal, Me.ButtonShowSelectedRow, Me.ButtonItem3, Me.ButtonShowSelectColumn, Me.ButtonPreview, Me.ButtonExportExcel})
         Me.ItemContainer1.TitleMouseOverStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
         Me.ItemContainer1.TitleStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
         '
@@ -258,21 +258,21 @@ Partial Class UC_Grid
         Me.ButtonShowSelectColumn.CommandParameter = "showfieldchoicer"
         Me.ButtonShowSelectColumn.Name = "ButtonShowSelectColumn"
         '
-        'ButtonItem4
+        'ButtonPreview
         '
-        Me.ButtonItem4.BeginGroup = True
-        Me.ButtonItem4.Command = Me.CommandGridOptions
-        Me.ButtonItem4.CommandParameter = "btn_Preview"
-        Me.ButtonItem4.Name = "ButtonItem4"
-        Me.ButtonItem4.Text = "print"
+        Me.ButtonPreview.BeginGroup = True
+        Me.ButtonPreview.Command = Me.CommandGridOptions
+        Me.ButtonPreview.CommandParameter = "btn_Preview"
+        Me.ButtonPreview.Name = "ButtonPreview"
+        Me.ButtonPreview.Text = "print"
         '
-        'ButtonItem5
+        'ButtonExportExcel
         '
-        Me.ButtonItem5.BeginGroup = True
-        Me.ButtonItem5.Command = Me.CommandGridOptions
-        Me.ButtonItem5.CommandParameter = "btnCmd_Export_To_Excel"
-        Me.ButtonItem5.Name = "ButtonItem5"
-        Me.ButtonItem5.Text = "خروجی اکسل"
+        Me.ButtonExportExcel.BeginGroup = True
+        Me.ButtonExportExcel.Command = Me.CommandGridOptions
+        Me.ButtonExportExcel.CommandParameter = "btnCmd_Export_To_Excel"
+        Me.ButtonExportExcel.Name = "ButtonExportExcel"
+        Me.ButtonExportExcel.Text = "خروجی اکسل"
         '
         'ButtonBarGrid
         '
@@ -425,8 +425,8 @@ Partial Class UC_Grid
     Friend WithEvents ButtonShowSelectedRow As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents ButtonItem3 As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents ButtonShowSelectColumn As DevComponents.DotNetBar.ButtonItem
-    Friend WithEvents ButtonItem4 As DevComponents.DotNetBar.ButtonItem
-    Friend WithEvents ButtonItem5 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonPreview As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonExportExcel As DevComponents.DotNetBar.ButtonItem
     Public WithEvents ButtonBarGrid As DevComponents.DotNetBar.Bar
     Public WithEvents ItemContainerButtonBarGrid As DevComponents.DotNetBar.ItemContainer
     Public WithEvents ButtonRefreshgrid As DevComponents.DotNetBar.ButtonItem
